@@ -110,6 +110,7 @@ Public Class frmMain
             SerialPort1.Close()
         End If
         Me.Close()
+        End
 
     End Sub
 
