@@ -49,6 +49,7 @@ Partial Class frmMain
         'SerialPort1
         '
         Me.SerialPort1.BaudRate = 4800
+        Me.SerialPort1.ReadTimeout = 1000
         '
         'lstCallsign
         '

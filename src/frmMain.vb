@@ -46,22 +46,34 @@ Public Class frmMain
         cmdClosePort.Enabled = True
         cboComPort.Enabled = False
 
-        SerialPort1.PortName = cboComPort.Text
-        SerialPort1.Open()
+        Try
+            SerialPort1.PortName = cboComPort.Text
+            SerialPort1.Open()
+        Catch ex As Exception
+            ' No port found, or a missing or busy one: Close Port sets the buttons back.
+            cmdClosePort_Click(sender, e)
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
 
         Do
             If SerialPort1.BytesToRead > 0 Then
                 PacketChar = SerialPort1.ReadChar
                 If PacketChar = 36 Then
                     Callsign = ""
-                    ' ReadLine blocks the UI until the line ends.
-                    PacketStr = Chr(PacketChar) & SerialPort1.ReadLine()
+                    ' ReadLine blocks the UI until the line ends, or for ReadTimeout at most; a packet
+                    ' whose line end does not come by then is dropped.
+                    Try
+                        PacketStr = Chr(PacketChar) & SerialPort1.ReadLine()
+                    Catch ex As TimeoutException
+                        Continue Do
+                    End Try
                     ' Fields sit at fixed 1-based positions, so a different packet layout yields
                     ' wrong values; Mid gives a shorter or empty string past the end.
-                    Longitude = Mid(PacketStr, 8, 7)
-                    LongitudeWE = Mid(PacketStr, 16, 1)
-                    Latitude = Mid(PacketStr, 18, 8)
-                    LatitudeNS = Mid(PacketStr, 27, 1)
+                    Latitude = Mid(PacketStr, 8, 7)
+                    LatitudeNS = Mid(PacketStr, 16, 1)
+                    Longitude = Mid(PacketStr, 18, 8)
+                    LongitudeWE = Mid(PacketStr, 27, 1)
                     ' The callsign runs from position 29 up to "*", at most ten characters, ending
                     ' at position 38.
                     MrkCharPos = 28

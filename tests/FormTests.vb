@@ -18,8 +18,8 @@ Public Class FormTests
         End Using
     End Sub
 
-    ' Clicks Open Port with a timer running, whose Tick the reading loop's DoEvents calls with the
-    ' tick's number until Close Port ends the loop.
+    ' Clicks Open Port with a timer running, whose Tick the reading loop's DoEvents (or a message box)
+    ' calls with the tick's number until the click's handler returns.
     Private Shared Sub Read(ByVal f As frmMain, ByVal tick As Action(Of Integer))
         Dim count As Integer = 0
         Using timer As New Timer With {.Interval = 100}
@@ -58,19 +58,44 @@ Public Class FormTests
     Public Sub OpenPortLogsEachSentenceThatStartsWithDollar()
         Using f As frmMain = Shown()
             Dim grid As DataGridView = CType(f.Controls("DataGridView1"), DataGridView)
+            Dim reached As Integer = 0
             Read(f, Sub(tick)
-                        If tick = 1 Then Send("no sentence" & vbCrLf & Sentence & "$GPWPL,3801.50,S,07901.25,E,ABCDEFGHIJKLM*2B" & vbCrLf)
+                        reached = tick
+                        ' A packet whose line end never comes; were reading to wait for it, the line end
+                        ' comes after three seconds.
+                        If tick = 1 Then
+                            Send("$GPWPL,3800")
+                            Threading.Tasks.Task.Delay(3000).ContinueWith(Sub(t) If reached < 5 Then Send(vbCrLf))
+                        End If
+                        If tick = 5 Then Send("no sentence" & vbCrLf & Sentence & "$GPWPL,3801.50,S,07901.25,E,ABCDEFGHIJKLM*2B" & vbCrLf)
                         ' Two logged rows and the grid's empty new row.
                         If grid.Rows.Count = 3 OrElse tick = 50 Then CType(f.Controls("cmdClosePort"), Button).PerformClick()
                     End Sub)
             Assert.Equal(3, grid.Rows.Count)
             Assert.IsType(Of Date)(grid.Rows(0).Cells(0).Value)
-            Assert.Equal(New Object() {"VELSANO", "3800.00 N", "07900.00 W"}, {grid.Rows(0).Cells(1).Value, grid.Rows(0).Cells(2).Value, grid.Rows(0).Cells(3).Value})
-            Assert.Equal(New Object() {"ABCDEFGHIJ", "3801.50 S", "07901.25 E"}, {grid.Rows(1).Cells(1).Value, grid.Rows(1).Cells(2).Value, grid.Rows(1).Cells(3).Value})
+            Assert.Equal(New Object() {"VELSANO", "07900.00 W", "3800.00 N"}, {grid.Rows(0).Cells(1).Value, grid.Rows(0).Cells(2).Value, grid.Rows(0).Cells(3).Value})
+            Assert.Equal(New Object() {"ABCDEFGHIJ", "07901.25 E", "3801.50 S"}, {grid.Rows(1).Cells(1).Value, grid.Rows(1).Cells(2).Value, grid.Rows(1).Cells(3).Value})
             Assert.Equal(2, CType(f.Controls("lstDateTime"), ListBox).Items.Count)
             Assert.Equal(New Object() {"VELSANO", "ABCDEFGHIJ"}, CType(f.Controls("lstCallsign"), ListBox).Items.Cast(Of Object)().ToArray())
-            Assert.Equal(New Object() {"3800.00 N", "3801.50 S"}, CType(f.Controls("lstLongitude"), ListBox).Items.Cast(Of Object)().ToArray())
-            Assert.Equal(New Object() {"07900.00 W", "07901.25 E"}, CType(f.Controls("lstLatitude"), ListBox).Items.Cast(Of Object)().ToArray())
+            Assert.Equal(New Object() {"07900.00 W", "07901.25 E"}, CType(f.Controls("lstLongitude"), ListBox).Items.Cast(Of Object)().ToArray())
+            Assert.Equal(New Object() {"3800.00 N", "3801.50 S"}, CType(f.Controls("lstLatitude"), ListBox).Items.Cast(Of Object)().ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OpenPortWithNoPortSetsTheButtonsBack()
+        Using f As frmMain = Shown()
+            f.Controls("cboComPort").Text = ""
+            Dim told As Boolean = False
+            Read(f, Sub(tick)
+                        Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(open) open IsNot f)
+                        If box IsNot Nothing Then
+                            told = True
+                            box.Close()
+                        End If
+                    End Sub)
+            Assert.True(told)
+            Assert.Equal({True, False, True}, Buttons(f))
         End Using
     End Sub
 
