@@ -1,6 +1,6 @@
 Public Class frmMain
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim MrkComPort As Integer = 0
+        Dim ComPortNo As Integer = 0
 
         cmdClosePort.Enabled = False
         ' Fill Grid only adds a fixed test row.
@@ -8,18 +8,18 @@ Public Class frmMain
 
         ' Each of COM1 to COM10 is probed by opening it, and failing or busy ports are skipped
         ' silently.
-        For MrkComPort = 1 To 10
+        For ComPortNo = 1 To 10
             Try
                 ' Str puts a leading space before positive numbers, which LTrim removes.
-                SerialPort1.PortName = "COM" + LTrim(Str(MrkComPort))
+                SerialPort1.PortName = "COM" + LTrim(Str(ComPortNo))
                 SerialPort1.Open()
                 If SerialPort1.IsOpen = True Then
-                    cboComPort.Items.Add("COM" & MrkComPort)
+                    cboComPort.Items.Add("COM" & ComPortNo)
                     SerialPort1.Close()
                 End If
             Catch
             End Try
-        Next MrkComPort
+        Next ComPortNo
 
         If cboComPort.Items.Count > 0 Then
             cboComPort.SelectedIndex = 0
@@ -34,13 +34,13 @@ Public Class frmMain
         Dim Latitude As String = ""
         Dim LongitudeWE As String = ""
         Dim LatitudeNS As String = ""
-        Dim MrkCharIn As String = ""
+        Dim CharIn As String = ""
         Dim Callsign As String
-        Dim MrkCharPos As Integer
+        Dim CharPos As Integer
 
         Callsign = ""
 
-        MrkCharPos = 0
+        CharPos = 0
         ' Open stays disabled while reading so DoEvents cannot start a second nested read loop.
         cmdOpenPort.Enabled = False
         cmdClosePort.Enabled = True
@@ -76,16 +76,16 @@ Public Class frmMain
                     LongitudeWE = Mid(PacketStr, 27, 1)
                     ' The callsign runs from position 29 up to "*", at most ten characters, ending
                     ' at position 38.
-                    MrkCharPos = 28
+                    CharPos = 28
 
                     Do
-                        MrkCharPos = MrkCharPos + 1
-                        MrkCharIn = Mid(PacketStr, MrkCharPos, 1)
-                        If MrkCharIn = "*" Then
+                        CharPos = CharPos + 1
+                        CharIn = Mid(PacketStr, CharPos, 1)
+                        If CharIn = "*" Then
                             Exit Do
                         End If
-                        Callsign = Callsign + MrkCharIn
-                    Loop Until MrkCharPos = 38
+                        Callsign = Callsign + CharIn
+                    Loop Until CharPos = 38
 
                     lstDateTime.Items.Add(DateTime.Now)
                     lstCallsign.Items.Add(Callsign)
